@@ -115,7 +115,7 @@ Public Class 切取用画像
         g.DrawImage(bitmap, 0, 0, destR, GraphicsUnit.Pixel) '描画
         bitmap.Dispose()
         g.Dispose()
-        ImageFl = PathnmWd & "\temporg.jpg"
+        ImageFl = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
         ' The old crop is deleted first so the new one replaces it.
         If File.Exists(ImageFl) Then File.Delete(ImageFl)
         PictureBox2.Image.Save(ImageFl, Imaging.ImageFormat.Jpeg)
@@ -218,7 +218,7 @@ Public Class 切取用画像
         ' The main screen then loads the temporg.jpg written by the last crop.
         Me.Dispose()
         GazoKakou = True
-        OoNmXx = PathnmWd & "\temporg.jpg"
+        OoNmXx = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
         開始.PictureBox1.Load(OoNmXx)
 
     End Sub

@@ -363,19 +363,20 @@ Public SWKakouEnd As Boolean
         If Sw_Name_Sonomama = False Then
             OutFlSufix = OutFlSufix + 1
             ' "###" adds no leading zeros, e.g. prefix "No" with suffix 7 gives "No7.jpg".
-            OutFlNm = PathnmWd + "\" + OutFlPre + Format(OutFlSufix, "###") + ".jpg"
+            OutFlNm = System.IO.Path.Combine(PathnmWd, OutFlPre + Format(OutFlSufix, "###") + ".jpg")
         Else
             Dim strNm_Org() As String
             Dim Max_no As Integer
-            strNm_Org = Org_ImageFl.Split("\")
+            strNm_Org = Org_ImageFl.Split(System.IO.Path.DirectorySeparatorChar)
             Max_no = strNm_Org.GetUpperBound(0)
-            ' The original file name is kept only when the path has at least two backslashes, e.g.
-            ' "C:\a\b.jpg" (upper bound 2). "C:\b.jpg" falls back to a numbered name.
+            ' The original file name is kept only when the path has at least two separators of the
+            ' platform, e.g. "C:\a\b.jpg" or "/a/b.jpg" (upper bound 2). "C:\b.jpg" falls back to a
+            ' numbered name.
             If Max_no > 1 Then
-                OutFlNm = PathnmWd + "\" + strNm_Org(Max_no)
+                OutFlNm = System.IO.Path.Combine(PathnmWd, strNm_Org(Max_no))
             Else
                 OutFlSufix = OutFlSufix + 1
-                OutFlNm = PathnmWd + "\" + OutFlPre + Format(OutFlSufix, "###") + ".jpg"
+                OutFlNm = System.IO.Path.Combine(PathnmWd, OutFlPre + Format(OutFlSufix, "###") + ".jpg")
             End If
         End If
         Iok = False
@@ -390,7 +391,7 @@ Public SWKakouEnd As Boolean
         '    名前が重複するなら付加番を変える
         Do Until Iok
             OutFlSufix = OutFlSufix + 1
-            OutFlNm = PathnmWd + "\" + OutFlPre + Format(OutFlSufix, "###") + ".jpg"
+            OutFlNm = System.IO.Path.Combine(PathnmWd, OutFlPre + Format(OutFlSufix, "###") + ".jpg")
             If Not System.IO.File.Exists(OutFlNm) Then Iok = True
         Loop
         Try

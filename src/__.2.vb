@@ -13,11 +13,11 @@ Public Class 開始
         If (d.GetDataPresent(DataFormats.Bitmap)) Then
             PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
             PictureBox1.Image = CType(d.GetData(DataFormats.Bitmap), Image)
-            ImageFl = PathnmWd & "\temporg.jpg"
+            ImageFl = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
             Org_ImageFl = ImageFl
             Try
                 PictureBox1.Image.Save(ImageFl, Imaging.ImageFormat.Jpeg)
-                OoNmXx = PathnmWd & "\work.jpg"
+                OoNmXx = System.IO.Path.Combine(PathnmWd, "work.jpg")
                 System.IO.File.Copy(ImageFl, OoNmXx, True)
             Catch e As Exception
                 MsgBox("クリップボードからの取り込み失敗")
@@ -27,7 +27,7 @@ Public Class 開始
         Clipboard.Clear()
     End Sub
 
-    Private Sub Load_Image()
+    Friend Sub Load_Image()
         Dim Xbai, xs, ys As Long
         If Sw_ClipMode Then
             ClipBord_Out()
@@ -63,7 +63,7 @@ Public Class 開始
         End Try
         ' temporg.jpg in the output folder is the working copy. File.Copy without overwrite fails
         ' when the target exists, hence the delete.
-        ImageFl = PathnmWd & "\temporg.jpg"
+        ImageFl = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
         If System.IO.File.Exists(ImageFl) Then
             System.IO.File.Delete(ImageFl)
         End If
@@ -111,26 +111,26 @@ Public Class 開始
         Dim Pnt As Int32
         PictureBox1.Load(Org_ImageFl)
         Rot = RotateNo
-        ' With SwRotateOk the code comes from O_flnm instead of RotateNo. The checks run in the
+        ' With SwRotateOk the code comes from Org_ImageFl instead of RotateNo. The checks run in the
         ' order 90, 180, 270, and a later match overrides an earlier one. Note that 270 maps to
         ' code 2 and 180 to code 3.
         If SwRotateOk Then
             Pnt = 0
             Rot = 0
-            Pnt = InStr(O_flnm, "R o t a t e")
+            Pnt = InStr(Org_ImageFl, "R o t a t e")
             If Pnt = 0 Then
-                Pnt = InStr(O_flnm, "Rotate")
+                Pnt = InStr(Org_ImageFl, "Rotate")
             End If
             If Pnt Then
-                Pnt = InStr(O_flnm, "(90)")
+                Pnt = InStr(Org_ImageFl, "(90)")
                 If Pnt Then
                     Rot = 1
                 End If
-                Pnt = InStr(O_flnm, "(180)")
+                Pnt = InStr(Org_ImageFl, "(180)")
                 If Pnt Then
                     Rot = 3
                 End If
-                Pnt = InStr(O_flnm, "(270)")
+                Pnt = InStr(Org_ImageFl, "(270)")
                 If Pnt Then
                     Rot = 2
                 End If
@@ -292,13 +292,12 @@ Public Class 開始
             Me.Height = FormHigO
         End If
 
-        ' No compression size is set yet. The main form is hidden and shrunk while 圧縮設定 collects
-        ' it, and Load_Image is not reached here.
+        ' No compression size is set yet. The main form is disabled while 圧縮設定 collects it, and
+        ' Load_Image is not reached here. The form is shown after Load whatever Visible says here, so
+        ' it is not shrunk: Mono fails to paint a shown form smaller than its menu bar.
         If ImgHig = 0 Or ImgWid = 0 Then
             Me.Visible = False
             Me.Enabled = False
-            Me.Height = 0
-            Me.Width = 0
             圧縮設定.Show()
             Exit Sub
         End If
@@ -470,7 +469,7 @@ Public Class 開始
         ' The new bitmap is resampled to exactly the box's width and height. The aspect ratio is
         ' whatever Kakou_Setting left in the box.
         Dim b2 As New System.Drawing.Bitmap(b1, x1, y1)
-        OoNm = PathnmWd & "\temp.jpg"
+        OoNm = System.IO.Path.Combine(PathnmWd, "temp.jpg")
         If System.IO.File.Exists(OoNm) Then
             System.IO.File.Delete(OoNm)
         End If
@@ -548,7 +547,7 @@ Public Class 開始
         ep.Param(0) = ecp_qlt
         Dim ici As System.Drawing.Imaging.ImageCodecInfo
         ici = GetEncoderInfo("image/jpeg")
-        OoNmXx = PathnmWd & "\work.jpg"
+        OoNmXx = System.IO.Path.Combine(PathnmWd, "work.jpg")
         If System.IO.File.Exists(OoNmXx) Then
             System.IO.File.Delete(OoNmXx)
         End If
@@ -604,11 +603,11 @@ Public Class 開始
     ''' </summary>
     Private Sub End_Shori()
         If SwEnd Then
-            ImageFl = PathnmWd & "\temporg.jpg"
+            ImageFl = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
             If System.IO.File.Exists(ImageFl) Then
                 System.IO.File.Delete(ImageFl)
             End If
-            ImageFl = PathnmWd & "\work.jpg"
+            ImageFl = System.IO.Path.Combine(PathnmWd, "work.jpg")
             If System.IO.File.Exists(ImageFl) Then
                 System.IO.File.Delete(ImageFl)
             End If
@@ -623,8 +622,8 @@ Public Class 開始
         FormWid = FormWidO - MapYoyu
         FormHig = FormHigO - MapYoyu
         SwEnd = False
-        ' Stepping back 2 reloads the current picture at the new window size.
-        Jstr = Jstr - 2
+        ' Stepping back 1 reloads the current picture at the new window size.
+        Jstr = Jstr - 1
         Load_Image()
         Me.Refresh()
 

@@ -21,7 +21,7 @@ Public Class 状況
         If SwRotateOk Then
             Rotate.Text = "ファイル名にRotateがあればそれに従う"
         Else
-            Rotate.Text = "ファイル名のRotateは無視してこの処理で指定したもの　(" & RotateKubun(RotateNo) & ")"
+            Rotate.Text = "ファイル名のRotateは無視してこの処理で指定したもの　(" & If(RotateNo = 10, "自動判定", RotateKubun(RotateNo)) & ")"
         End If
         ' When several flags are true the last one checked wins. When none is true, the label
         ' keeps its designer text.

@@ -1,0 +1,3 @@
+Public Class EXIF情報
+
+End Class

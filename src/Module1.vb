@@ -446,9 +446,9 @@ Public SWKakouEnd As Boolean
             iExt = InStr(Exif_File, ".JPG")
         End If
         If iExt = 0 Then Exit Sub
-        Dim imgfl As Object
-        imgfl = New System.IO.FileStream(Exif_File, IO.FileMode.Open, IO.FileAccess.Read)
-        glaph = Image.FromStream(imgfl)
+        ' Loaded from the file itself: Mono's System.Drawing gives no property items to a picture
+        ' read from a stream.
+        glaph = Image.FromFile(Exif_File)
         pitem = glaph.PropertyItems
 
         Idxno = 0

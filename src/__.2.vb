@@ -201,7 +201,9 @@ Public Class 開始
         Dim FilLst(1) As String
         Dim Fli, FlCnt As Integer
         Try
-            Dim fileEntries As String() = System.IO.Directory.GetFiles(targetDirectory, "*.jpg")
+            ' Subfolders are read into the same list: a call per subfolder would overwrite
+            ' Str_flnm and Istr with its own files.
+            Dim fileEntries As String() = System.IO.Directory.GetFiles(targetDirectory, "*.jpg", System.IO.SearchOption.AllDirectories)
             Dim fileName As String
             ' ファイルリストのループ
             For Each fileName In fileEntries
@@ -215,12 +217,6 @@ Public Class 開始
                     End If
                 End If
             Next
-            Dim subdirectoryEntries As String() = System.IO.Directory.GetDirectories(targetDirectory)
-            Dim subdirectory As String
-            For Each subdirectory In subdirectoryEntries
-                ' サブフォルダを再帰的に読む
-                DirRead(subdirectory)
-            Next subdirectory
         Catch e As Exception
 
         End Try

@@ -62,7 +62,15 @@ Public Class アルバム加工Tests
         End Using
     End Sub
 
-    Private Function Kaishi() As 開始
+    ''' <summary>
+    ''' Writes 300 x 200 pictures under the given names and starts the program; settings not stored
+    ''' by the test are 160 x 120, 10 k, 指定したサイズに圧縮.
+    ''' </summary>
+    Private Function Kaishi(ByVal ParamArray Namae() As String) As 開始
+        For Each N As String In Namae
+            Gazou(N, 300, 200)
+        Next
+        If GetSetting(Reg_Appl, Reg_Key, "output") = "" Then Settei(160, 120, 10, "k", "K")
         My.Forms.開始.Show()
         Return My.Forms.開始
     End Function
@@ -119,11 +127,7 @@ Public Class アルバム加工Tests
 
     <Fact>
     Public Sub 飛ばすと前の画像()
-        Gazou("a.jpg", 300, 200)
-        Gazou("b.jpg", 300, 200)
-        Gazou("c.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg", "c.jpg")
         MouseUp(F.PictureBox1, MouseButtons.Right)
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
         F.MenuItem11.PerformClick()
@@ -140,10 +144,7 @@ Public Class アルバム加工Tests
 
     <Fact>
     Public Sub 終りで保管した設定を次の開始で読む()
-        Gazou("a.jpg", 300, 200)
-        Gazou("b.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg")
         F.mapsize800600.PerformClick()
         F.wrtbef_kakunin_on.PerformClick()
         F.MenuItem13.PerformClick()
@@ -193,9 +194,7 @@ Public Class アルバム加工Tests
     <Fact>
     Public Sub 画像情報の表示を切替える()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "exif.jpg"), Path.Combine(Nyuryoku, "a.jpg"))
-        Gazou("b.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("b.jpg")
         F.MenuItem7.PerformClick()
         Dim E As EXIF情報 = My.Forms.EXIF情報
         Assert.True(E.Visible)
@@ -210,10 +209,7 @@ Public Class アルバム加工Tests
 
     <Fact>
     Public Sub Rotate指定通りでファイル名の向きに回す()
-        Gazou("x Rotate(90).jpg", 300, 200)
-        Gazou("y.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("x Rotate(90).jpg", "y.jpg")
         F.MenuItem21.PerformClick()
         Assert.Equal(New Size(200, 300), F.PictureBox1.Image.Size)
 
@@ -223,11 +219,7 @@ Public Class アルバム加工Tests
 
     <Fact>
     Public Sub 画面サイズを変えても今の画像()
-        Gazou("a.jpg", 300, 200)
-        Gazou("b.jpg", 300, 200)
-        Gazou("c.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg", "c.jpg")
         MouseUp(F.PictureBox1, MouseButtons.Right)
         F.mapsize800600.PerformClick()
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
@@ -236,34 +228,25 @@ Public Class アルバム加工Tests
 
     <Fact>
     Public Sub 自動判定の回転を設定状況に表示する()
-        Gazou("a.jpg", 300, 200)
-        Gazou("b.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
         SaveSetting(Reg_Appl, Reg_Key, "Option", "ON,,,,,")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg")
         F.MenuItem26.PerformClick()
         Assert.Equal("ファイル名のRotateは無視してこの処理で指定したもの　(自動判定)", My.Forms.状況.Rotate.Text)
     End Sub
 
     <Fact>
     Public Sub サブフォルダの画像も名前順に読む()
-        Gazou("a.jpg", 300, 200)
-        Gazou("c.jpg", 300, 200)
         Directory.CreateDirectory(Path.Combine(Nyuryoku, "sub"))
         Gazou(Path.Combine("sub", "b.jpg"), 300, 200)
         File.WriteAllText(Path.Combine(Nyuryoku, "memo.txt"), "")
-        Settei(160, 120, 10, "k", "K")
-        Kaishi()
+        Kaishi("a.jpg", "c.jpg")
         Assert.Equal(3L, Istr)
         Assert.Equal(Path.Combine(Nyuryoku, "sub", "b.jpg"), Str_flnm(3))
     End Sub
 
     <Fact>
     Public Sub 元の名前のまま書込む()
-        Gazou("a.jpg", 300, 200)
-        Gazou("b.jpg", 300, 200)
-        Settei(160, 120, 10, "k", "K")
-        Dim F As 開始 = Kaishi()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg")
         Sw_Name_Sonomama = True
         MouseUp(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("a.jpg"))

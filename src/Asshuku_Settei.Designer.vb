@@ -190,12 +190,12 @@ Partial Class 圧縮設定
         '
         'Button1
         '
-        Me.Button1.UseVisualStyleBackColor = True
         Me.Button1.Location = New System.Drawing.Point(350, 340)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(94, 28)
         Me.Button1.TabIndex = 10
         Me.Button1.Text = "OK"
+        Me.Button1.UseVisualStyleBackColor = True
         '
         '圧縮設定
         '

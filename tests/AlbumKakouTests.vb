@@ -75,8 +75,8 @@ Public Class アルバム加工Tests
         Return My.Forms.開始
     End Function
 
-    Private Shared Sub MouseUp(ByVal Seigyo As Control, ByVal Botan As MouseButtons)
-        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Seigyo, {New MouseEventArgs(Botan, 1, 5, 5, 0)})
+    Private Shared Sub Mouse(ByVal Seigyo As Control, ByVal Botan As MouseButtons, Optional ByVal x As Integer = 5, Optional ByVal y As Integer = 5, Optional ByVal Shurui As String = "OnMouseUp")
+        GetType(Control).GetMethod(Shurui, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Seigyo, {New MouseEventArgs(Botan, 1, x, y, 0)})
     End Sub
 
     Private Function Shutsuryoku_Gazou(ByVal Namae As String) As Size
@@ -94,13 +94,13 @@ Public Class アルバム加工Tests
         Dim F As 開始 = Kaishi()
         Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
 
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(640, 480), Shutsuryoku_Gazou("No1.jpg"))
         Assert.InRange(New FileInfo(Path.Combine(Shutsuryoku, "No1.jpg")).Length, 35000, 55000)
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
 
         ' A portrait picture is written with width and height swapped.
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(480, 640), Shutsuryoku_Gazou("No2.jpg"))
     End Sub
 
@@ -112,7 +112,7 @@ Public Class アルバム加工Tests
         Dim F As 開始 = Kaishi()
         F.MenuItem21.PerformClick()
         ' 縦横比率: a quarter-turned picture gets the size turned too.
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(240, 320), Shutsuryoku_Gazou("No1.jpg"))
         ' "%" aims at 30 per cent of the resized picture as first saved (temp.jpg).
         Dim Moto As Long = New FileInfo(Path.Combine(Shutsuryoku, "temp.jpg")).Length
@@ -121,14 +121,14 @@ Public Class アルバム加工Tests
         ' 加工しない: the picture keeps the size it is shown at.
         Zentai_TateYoko_Hiritsu = False
         Zentai_TateYoko_Shinai = True
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(500, 300), Shutsuryoku_Gazou("No2.jpg"))
     End Sub
 
     <Fact>
     Public Sub 飛ばすと前の画像()
         Dim F As 開始 = Kaishi("a.jpg", "b.jpg", "c.jpg")
-        MouseUp(F.PictureBox1, MouseButtons.Right)
+        Mouse(F.PictureBox1, MouseButtons.Right)
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
         F.MenuItem11.PerformClick()
         Assert.Equal(Path.Combine(Nyuryoku, "c.jpg"), F.Text)
@@ -137,8 +137,8 @@ Public Class アルバム加工Tests
         F.MenuItem12.PerformClick()
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
         ' A right click beside the picture goes back too, and stops at the first.
-        MouseUp(F, MouseButtons.Right)
-        MouseUp(F, MouseButtons.Right)
+        Mouse(F, MouseButtons.Right)
+        Mouse(F, MouseButtons.Right)
         Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
     End Sub
 
@@ -156,7 +156,7 @@ Public Class アルバム加工Tests
         Assert.True(SwKakouWriteStop)
         Assert.Equal(Nyuryoku, PathnmRD)
         ' With confirmation on, a left click only shows the result; a click on it writes.
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Empty(Directory.GetFiles(Shutsuryoku, "No*.jpg"))
         F.PictureBox2.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.PictureBox2, {EventArgs.Empty})
         Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("No1.jpg"))
@@ -181,7 +181,7 @@ Public Class アルバム加工Tests
         Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
         Assert.Contains("@20@k@@320@240@0@1000@700@False@0@1@0@", GetSetting(Reg_Appl, Reg_Key, "output"))
 
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(320, 240), Shutsuryoku_Gazou("No1.jpg"))
         Assert.InRange(New FileInfo(Path.Combine(Shutsuryoku, "No1.jpg")).Length, 14000, 22000)
 
@@ -220,7 +220,7 @@ Public Class アルバム加工Tests
     <Fact>
     Public Sub 画面サイズを変えても今の画像()
         Dim F As 開始 = Kaishi("a.jpg", "b.jpg", "c.jpg")
-        MouseUp(F.PictureBox1, MouseButtons.Right)
+        Mouse(F.PictureBox1, MouseButtons.Right)
         F.mapsize800600.PerformClick()
         Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
         Assert.Equal(New Size(800, 600), F.Size)
@@ -245,10 +245,26 @@ Public Class アルバム加工Tests
     End Sub
 
     <Fact>
+    Public Sub 切取った部分を書込んで同じ画像に戻る()
+        Dim F As 開始 = Kaishi("a.jpg", "b.jpg")
+        Mouse(F.PictureBox1, MouseButtons.Middle)
+        Dim K As 切取用画像 = My.Forms.切取用画像
+        Mouse(K.PictureBox3, MouseButtons.Left, 10, 20, "OnMouseDown")
+        Mouse(K.PictureBox3, MouseButtons.Left, 110, 70)
+        Assert.Equal(New Size(100, 50), K.PictureBox2.Image.Size)
+        K.MenuItem4.PerformClick()
+        Assert.True(K.IsDisposed)
+
+        Mouse(F.PictureBox1, MouseButtons.Left)
+        Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("No1.jpg"))
+        Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
+    End Sub
+
+    <Fact>
     Public Sub 元の名前のまま書込む()
         Dim F As 開始 = Kaishi("a.jpg", "b.jpg")
         Sw_Name_Sonomama = True
-        MouseUp(F.PictureBox1, MouseButtons.Left)
+        Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("a.jpg"))
     End Sub
 End Class

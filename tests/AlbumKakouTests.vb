@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -158,7 +156,7 @@ Public Class アルバム加工Tests
         ' With confirmation on, a left click only shows the result; a click on it writes.
         Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Empty(Directory.GetFiles(Shutsuryoku, "No*.jpg"))
-        F.PictureBox2.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.PictureBox2, {EventArgs.Empty})
+        Mouse(F.PictureBox2, MouseButtons.Left, Shurui:="OnClick")
         Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("No1.jpg"))
     End Sub
 

@@ -10,7 +10,7 @@ Public Class 開始
     Private Sub ClipBord_Out()
         'Bitmapデータを取得
         Dim d As IDataObject = Clipboard.GetDataObject
-        If (d.GetDataPresent(DataFormats.Bitmap)) Then
+        If d IsNot Nothing AndAlso d.GetDataPresent(DataFormats.Bitmap) Then
             PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
             PictureBox1.Image = CType(d.GetData(DataFormats.Bitmap), Image)
             ImageFl = System.IO.Path.Combine(PathnmWd, "temporg.jpg")
@@ -661,7 +661,7 @@ Public Class 開始
         RotateNo = 1
         SwRotateOk = False
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
     End Sub
 
     Private Sub RotateM90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RotateM90.Click
@@ -669,7 +669,7 @@ Public Class 開始
         RotateNo = 2
         SwRotateOk = False
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
     End Sub
 
     Private Sub Rotate0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rotate0.Click
@@ -677,7 +677,7 @@ Public Class 開始
         RotateNo = 0
         SwRotateOk = False
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
     End Sub
 
     Private Sub Rotate180_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rotate180.Click
@@ -685,7 +685,7 @@ Public Class 開始
         RotateNo = 3
         SwRotateOk = False
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
     End Sub
 
     Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
@@ -693,7 +693,7 @@ Public Class 開始
         SwRotateOk = True
         RotateNo = 0
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
     End Sub
 
     ''' <summary>
@@ -947,7 +947,7 @@ Public Class 開始
         SwRotateOk = False
         RotateNo = 10
         Option_Set()
-        Rotate_Check()
+        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
 
     End Sub
 

@@ -216,6 +216,28 @@ Public Class アルバム加工Tests
     End Sub
 
     <Fact>
+    Public Sub 表示中の大きな画像を回転処理で回して書込む()
+        Gazou("a.jpg", 900, 1400)
+        Gazou("b.jpg", 800, 600)
+        Settei(640, 480, 50, "k", "K")
+        Dim F As 開始 = Kaishi()
+        F.Rotate90.PerformClick()
+        Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
+        Mouse(F.PictureBox1, MouseButtons.Left)
+        Assert.Equal(New Size(640, 480), Shutsuryoku_Gazou("No1.jpg"))
+        Assert.Equal(Path.Combine(Nyuryoku, "b.jpg"), F.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 空のクリップボードでクリップモードに切替える()
+        Dim F As 開始 = Kaishi("a.jpg")
+        F.get_clip.PerformClick()
+        Assert.Equal("クリップからの画像を書込む", F.MenuItem10.Text)
+        Mouse(F, MouseButtons.Left)
+        Assert.True(Sw_ClipMode)
+    End Sub
+
+    <Fact>
     Public Sub 画面サイズを変えても今の画像()
         Dim F As 開始 = Kaishi("a.jpg", "b.jpg", "c.jpg")
         Mouse(F.PictureBox1, MouseButtons.Right)

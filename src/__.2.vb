@@ -625,6 +625,20 @@ Public Class 開始
 
     End Sub
 
+    ''' <summary>
+    ''' 回転処理 from the menu: the current picture is loaded again, so Load_Image turns it and lays the
+    ''' box out for it. A clipboard picture is turned in place, since Load_Image would read the
+    ''' clipboard again.
+    ''' </summary>
+    Private Sub Kaiten_Saihyoji()
+        If Sw_ClipMode Then
+            Rotate_Check()
+        Else
+            Jstr = Jstr - 1
+            Load_Image()
+        End If
+    End Sub
+
     Public Sub New()
         MyBase.New()
 
@@ -661,7 +675,7 @@ Public Class 開始
         RotateNo = 1
         SwRotateOk = False
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
     End Sub
 
     Private Sub RotateM90_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RotateM90.Click
@@ -669,7 +683,7 @@ Public Class 開始
         RotateNo = 2
         SwRotateOk = False
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
     End Sub
 
     Private Sub Rotate0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rotate0.Click
@@ -677,7 +691,7 @@ Public Class 開始
         RotateNo = 0
         SwRotateOk = False
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
     End Sub
 
     Private Sub Rotate180_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rotate180.Click
@@ -685,7 +699,7 @@ Public Class 開始
         RotateNo = 3
         SwRotateOk = False
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
     End Sub
 
     Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
@@ -693,7 +707,7 @@ Public Class 開始
         SwRotateOk = True
         RotateNo = 0
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
     End Sub
 
     ''' <summary>
@@ -947,7 +961,7 @@ Public Class 開始
         SwRotateOk = False
         RotateNo = 10
         Option_Set()
-        If Sw_ClipMode Then Rotate_Check() Else Map_Set()
+        Kaiten_Saihyoji()
 
     End Sub
 

@@ -160,6 +160,8 @@ Public Class 開始
                     .Image = .Image
                 End With
             Case 10
+                Exif_File = Org_ImageFl
+                Exif_Kaiseki()
                 Select Case Exif_Muki
                     ' Only EXIF orientations 6 and 8 are handled. Other values, upside-down
                     ' included, leave the picture unrotated.

@@ -206,6 +206,16 @@ Public Class アルバム加工Tests
     End Sub
 
     <Fact>
+    Public Sub 画像情報の表示なしで自動判定はEXIFの向きに回す()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "exif.jpg"), Path.Combine(Nyuryoku, "a.jpg"))
+        Dim F As 開始 = Kaishi("b.jpg")
+        F.RotateAuto.PerformClick()
+        Assert.Equal(New Size(48, 64), F.PictureBox1.Image.Size)
+        Mouse(F.PictureBox1, MouseButtons.Right)
+        Assert.Equal(New Size(300, 200), F.PictureBox1.Image.Size)
+    End Sub
+
+    <Fact>
     Public Sub Rotate指定通りでファイル名の向きに回す()
         Dim F As 開始 = Kaishi("x Rotate(90).jpg", "y.jpg")
         F.MenuItem21.PerformClick()

@@ -27,6 +27,7 @@ Public Class 切取用画像
             ePos = e
             Sta_Pt = e.Location
             g.Dispose()
+            p.Dispose()
         End If
     End Sub
     Private Sub PictureBox3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
@@ -82,6 +83,7 @@ Public Class 切取用画像
         p.DashStyle = Drawing2D.DashStyle.Dash
         g.DrawRectangle(p, sPos.X, sPos.Y, ePos.X - sPos.X, ePos.Y - sPos.Y) '前のと結ぶ
         g.Dispose()
+        p.Dispose()
         ' Drags under 2 pixels, or drawn up or to the left, give a negative or tiny size and crop
         ' nothing.
         If ePos.X - sPos.X < 2 Or ePos.Y - sPos.Y < 2 Then Exit Sub
@@ -106,6 +108,7 @@ Public Class 切取用画像
         bitmap = New Bitmap(PictureBox3.Image) '描画領域のコピー
 
         With PictureBox2
+            If .Image IsNot Nothing Then .Image.Dispose()
             .Image = New Bitmap(w_ept.X - w_spt.X, w_ept.Y - w_spt.Y) 'イメージ初期化
             .SizeMode = PictureBoxSizeMode.AutoSize
             g = Graphics.FromImage(.Image)
@@ -204,8 +207,9 @@ Public Class 切取用画像
                 Exit Sub
         End Select
         PictureBox3.Refresh()
-        ' Only rotated images reach here, so ImageFl is written only when a turn was applied.
-        PictureBox3.Image.Save(ImageFl, Imaging.ImageFormat.Jpeg)
+        ' Only rotated images reach here, so ImageFl is written only when a turn was applied, and
+        ' only while no part is cut out: ImageFl then holds the cut-out part.
+        If PictureBox2.Image Is Nothing Then PictureBox3.Image.Save(ImageFl, Imaging.ImageFormat.Jpeg)
     End Sub
 
     Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp

@@ -396,10 +396,11 @@ Public SWKakouEnd As Boolean
         Loop
         Try
             ' The processed file is deleted only after the copy succeeds. Any error ends the sub
-            ' without a message.
+            ' with a message.
             FileCopy(OoNmXx, OutFlNm)
             System.IO.File.Delete(OoNmXx)
         Catch e As Exception
+            MsgBox(OutFlNm & "　書込みに失敗しました　" & e.Message)
         End Try
 
     End Sub
@@ -450,6 +451,7 @@ Public SWKakouEnd As Boolean
         ' read from a stream.
         glaph = Image.FromFile(Exif_File)
         pitem = glaph.PropertyItems
+        glaph.Dispose()
 
         Idxno = 0
 
@@ -457,6 +459,7 @@ Public SWKakouEnd As Boolean
 
         Exif_Maker = ""
         Exif_Model = ""
+        Exif_Satsueibi = ""
         Exif_Size_yoko = ""
         Exif_Size_tate = ""
         Exif_Muki = ""
@@ -557,7 +560,7 @@ Public SWKakouEnd As Boolean
                 Case "829D"           'レンズF値(絞)
                     stmp1 = "レンズF値(絞):"
                     RatDbl = strngtmp.Split(" ")
-                    strngtmp = "  F" & Format("99.99", RatDbl(0) / RatDbl(1))
+                    strngtmp = "  F" & Format(RatDbl(0) / RatDbl(1), "0.##")
                     Exif_F = stmp1 + strngtmp
                     stmp2 = stmp1 + strngtmp
                 Case "8827"           'ISO
@@ -580,7 +583,7 @@ Public SWKakouEnd As Boolean
                     stmp1 = "光源:"
                     Exif_Kogen = stmp1 + strngtmp
                     stmp2 = stmp1 + strngtmp
-                Case "8209"           'ﾌﾗｯｼｭ
+                Case "9209"           'ﾌﾗｯｼｭ
                     stmp1 = "フラッシュ:"
                     Exif_Flash = stmp1 + strngtmp
                     stmp2 = stmp1 + strngtmp

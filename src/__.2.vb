@@ -364,6 +364,7 @@ Public Class 開始
             If Sw_ClipMode Then
                 Try
                     PictureBox1.Image.Dispose()
+                    PictureBox1.Image = Nothing
                 Catch e2 As Exception
                 End Try
 
@@ -372,6 +373,7 @@ Public Class 開始
             Pic2_Draw()
             If Sw_ClipMode Then
                 PictureBox1.Image.Dispose()
+                PictureBox1.Image = Nothing
             End If
             ' With confirmation on, the picture stays on screen. Clicking the result in
             ' PictureBox2 writes it and advances.
@@ -467,11 +469,13 @@ Public Class 開始
         ' The new bitmap is resampled to exactly the box's width and height. The aspect ratio is
         ' whatever Kakou_Setting left in the box.
         Dim b2 As New System.Drawing.Bitmap(b1, x1, y1)
+        b1.Dispose()
         OoNm = System.IO.Path.Combine(PathnmWd, "temp.jpg")
         If System.IO.File.Exists(OoNm) Then
             System.IO.File.Delete(OoNm)
         End If
-        b2.Save(OoNm)
+        b2.Save(OoNm, Imaging.ImageFormat.Jpeg)
+        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
         PictureBox2.Image = b2
         Dim Quality As Integer
         Dim FLen As Int64
@@ -660,7 +664,8 @@ Public Class 開始
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         Dim O_bun As String
         O_bun = InputBox("加工した画像ファイルの名前の固定部分を指定してください", "名前の指定 <<<この名前に連番が振られます>>>", OutFlPre)
-        If O_bun = OutFlPre Then
+        ' Cancel returns an empty string, which leaves the name as it is.
+        If O_bun = OutFlPre Or O_bun = "" Then
             Return
         End If
         OutFlPre = O_bun
@@ -895,6 +900,7 @@ Public Class 開始
                         End If
                     Next
                 Catch ex As Exception
+                    MsgBox("削除できない画像があります　" & ex.Message)
                 End Try
             End If
 

@@ -197,7 +197,7 @@ Public Class アルバム加工Tests
         Dim E As EXIF情報 = My.Forms.EXIF情報
         Assert.True(E.Visible)
         Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), E.Label2.Text)
-        Assert.Equal(String.Join(vbCrLf, "メーカー:TestMaker", "モデル:TM-1", "撮影日時:2026:12:01 10:20:30", "幅:64   縦:48", "縦向き(左が上)", "容量　566バイト"), E.Label1.Text)
+        Assert.Equal(String.Join(vbCrLf, "メーカー:TestMaker", "モデル:TM-1", "撮影日時:2026:12:01 10:20:30", "幅:64   縦:48", "縦向き(左が上)", "レンズF値(絞):  F5.66", "容量　586バイト"), E.Label1.Text)
         Assert.Equal("ON,,,,,", GetSetting(Reg_Appl, Reg_Key, "Option"))
 
         F.MenuItem7.PerformClick()
@@ -245,6 +245,13 @@ Public Class アルバム加工Tests
         Assert.Equal("クリップからの画像を書込む", F.MenuItem10.Text)
         Mouse(F, MouseButtons.Left)
         Assert.True(Sw_ClipMode)
+        ' Writing the picture still shown, with no new one on the clipboard, leaves a window that
+        ' paints.
+        Mouse(F.PictureBox1, MouseButtons.Left)
+        Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("No1.jpg"))
+        Using B As New Bitmap(F.Width, F.Height)
+            F.PictureBox1.DrawToBitmap(B, New Rectangle(0, 0, F.Width, F.Height))
+        End Using
     End Sub
 
     <Fact>
@@ -288,6 +295,16 @@ Public Class アルバム加工Tests
         Mouse(F.PictureBox1, MouseButtons.Left)
         Assert.Equal(New Size(160, 120), Shutsuryoku_Gazou("No1.jpg"))
         Assert.Equal(Path.Combine(Nyuryoku, "a.jpg"), F.Text)
+
+        ' A turned picture: zooming out after cutting keeps the part for the main window.
+        F.Rotate90.PerformClick()
+        Mouse(F.PictureBox1, MouseButtons.Middle)
+        K = My.Forms.切取用画像
+        Mouse(K.PictureBox3, MouseButtons.Left, 10, 20, "OnMouseDown")
+        Mouse(K.PictureBox3, MouseButtons.Left, 110, 70)
+        K.MenuItem2.PerformClick()
+        K.MenuItem4.PerformClick()
+        Assert.Equal(New Size(100, 50), F.PictureBox1.Image.Size)
     End Sub
 
     <Fact>

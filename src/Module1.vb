@@ -613,7 +613,7 @@ Public SWKakouEnd As Boolean
         Next imgPrpItm
     End Sub
     Public Exif_Pro_Hantei As Boolean = False
-    Public Exif_File As String = Chr(34) & " ' チェックするjpg画像ファイルの名前"
+    Public Exif_File As String = "" ' チェックするjpg画像ファイルの名前
     Public Exif_Maker As String = ""
     Public Exif_Model As String = ""
     Public Exif_Size_yoko As String = ""

@@ -431,7 +431,7 @@ Public SWKakouEnd As Boolean
         Dim glaph As Object
         Dim imgPrpItm As Imaging.PropertyItem
         Dim pitem() As Imaging.PropertyItem
-        Dim Idxno, Lenpitem As Integer
+        Dim Idxno, Typepitem As Integer
         Dim strWk1 As String
         Dim ltmp1, ltmp2 As Long
         Dim stmp1, stmp2 As String
@@ -476,11 +476,11 @@ Public SWKakouEnd As Boolean
         Exif_Gps_keido = ""
         Exif_Gps_NS = ""
         Exif_Gps_Ido = ""
-        Lenpitem = 0
+        Typepitem = 0
         For Each imgPrpItm In pitem
             ' Tag ids are compared as hex without leading zeros, so 0x010F becomes "10F".
             strWk1 = imgPrpItm.Id.ToString("X")
-            Lenpitem = pitem(Idxno).Type
+            Typepitem = pitem(Idxno).Type
 
             '1 = バイトの配列。2 = ASCII文字列。ヌル終了でなければならない。
             '3 = ショート (16 ビット符号無し整数) 。
@@ -488,7 +488,7 @@ Public SWKakouEnd As Boolean
             '5 = 符号無し有理数。2 つの ULONG で構成されます。1 つは分子で、もう 1 つは分母です。
             '9 = ロング (32 ビット符号つき整数)。
             '10 = 符号つき有理数。2 つの SLONG で構成されます。1 つは分子で、もう 1 つは分母です。
-            Select Case Lenpitem
+            Select Case Typepitem
                 Case 1
                     strngtmp = BitConverter.ToString(pitem(Idxno).Value, 0)
                 Case 2

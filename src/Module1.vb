@@ -259,8 +259,6 @@ Public SWKakouEnd As Boolean
     End Sub
     Sub Get_Input_inf()
         PathnmRD = ""
-        Dim Errmsg As String
-        Errmsg = ""
         Dim chDt As String
         chDt = GetSetting(Reg_Appl, Reg_Key, "input", "None")
         If chDt = "None" Then
@@ -409,14 +407,13 @@ Public SWKakouEnd As Boolean
     ''' Cancel and leaves the answer in MsgRcd.
     ''' </summary>
     Public Sub dupl_chk()
-        Dim r1, mg As Object
+        Dim r1 As Object
         If Not System.IO.File.Exists(OutFlNm) Then
             Iok = True
             Exit Sub
         End If
         Iok = False
 
-        mg = MsgBoxStyle.YesNo
         r1 = "重複"
         Dim str1 As Object
         str1 = OutFlNm & "　ファイル名が重複しています　はい=上塗りします　いいえ=付加番を付け替えて別名で書込みます　キャンセル=書込みません　"

@@ -147,22 +147,21 @@ Public Class 切取用画像
         ' The file is reloaded on every call, so each zoom or move rotates a fresh copy and the
         ' turns never add up.
         PictureBox3.Load(Org_ImageFl)
-        Dim sfl As String = Org_ImageFl
         ' RotateNo is used unless SwRotateOk is set; then only the file name decides, and with no
         ' matching text the image is not rotated.
         Dim rsw As Integer = RotateNo
         If SwRotateOk = True Then
             Dim i As Integer = 0
             rsw = 0
-            i = InStr(sfl, "R o t a t e")
-            If i = 0 Then i = InStr(sfl, "Rotate")
+            i = InStr(Org_ImageFl, "R o t a t e")
+            If i = 0 Then i = InStr(Org_ImageFl, "Rotate")
             If i Then
                 ' Later matches win, so a name holding both "(90)" and "(180)" gives 3.
-                i = InStr(sfl, "(90)")
+                i = InStr(Org_ImageFl, "(90)")
                 If i Then rsw = 1
-                i = InStr(sfl, "(180)")
+                i = InStr(Org_ImageFl, "(180)")
                 If i Then rsw = 3
-                i = InStr(sfl, "(270)")
+                i = InStr(Org_ImageFl, "(270)")
                 If i Then rsw = 2
             End If
         End If

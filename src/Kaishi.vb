@@ -212,7 +212,7 @@ Public Class 開始
                 If fileName <> "" Then
                     Dim fileAttrs As FileAttribute
                     fileAttrs = System.IO.File.GetAttributes(fileName)
-                    If fileAttrs <> CInt(FileAttribute.Directory) Then
+                    If fileAttrs <> FileAttribute.Directory Then
                         Istr = Istr + 1
                         ReDim Preserve FilLst(Istr)
                         FilLst(Istr) = fileName
@@ -464,11 +464,9 @@ Public Class 開始
         ' PictureBox1.Image holds the full-size picture however the box zooms it, so b1 keeps all
         ' source pixels.
         Dim b1 As New System.Drawing.Bitmap(PictureBox1.Image)
-        Dim x1 As Int64 = PictureBox2.Width
-        Dim y1 As Int64 = PictureBox2.Height
         ' The new bitmap is resampled to exactly the box's width and height. The aspect ratio is
         ' whatever Kakou_Setting left in the box.
-        Dim b2 As New System.Drawing.Bitmap(b1, x1, y1)
+        Dim b2 As New System.Drawing.Bitmap(b1, PictureBox2.Width, PictureBox2.Height)
         b1.Dispose()
         OoNm = System.IO.Path.Combine(PathnmWd, "temp.jpg")
         If System.IO.File.Exists(OoNm) Then
